@@ -1,0 +1,21 @@
+Namespace My.Resources
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module Resources
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("ProLoad.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property icons8_Download_30px() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("icons8_Download_30px"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
