@@ -18,11 +18,9 @@ Public Class subform3
             Dim tds As New System.Threading.Thread(AddressOf dd)
             My.Settings.download = True
             tds.Start()
+            My.Settings.url = TextBox2.Text
+            My.Settings.Save()
         End If
-        ' This runs on every click, even when validation fails, and Load later restores this value
-        ' into TextBox2.
-        My.Settings.url = SaveFileDialog1.FileName
-        My.Settings.Save()
 
     End Sub
 
@@ -109,9 +107,7 @@ Public Class subform3
         Try
                 My.Settings.convertsize += 1
                 SetLabelText(Labelstat, "Status: Convert to mp3...")
-            ' GetFileName leaves just "ffmpeg.exe", so the process is located by the system search
-            ' rather than beside the executable.
-            cProcess.StartInfo.FileName = System.IO.Path.GetFileName(Application.ExecutablePath + "\ffmpeg.exe")
+            cProcess.StartInfo.FileName = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe"
             ' ffmpeg encodes with libmp3lame, two channels (-ac 2) and variable quality level 2
             ' (-q:a 2).
             cProcess.StartInfo.Arguments = String.Format("-i ""{0}"" -c:a libmp3lame -ac 2 -q:a 2 ""{1}"" ", wName, mPath)
@@ -167,12 +163,13 @@ Public Class subform3
         Try
             My.Settings.convertsize += 1
             SetLabelText(Labelstat, "Status: Convert ...")
-            cProcess.StartInfo.FileName = System.IO.Path.GetFileName(Application.ExecutablePath & "\ffmpeg.exe")
+            cProcess.StartInfo.FileName = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe"
             If TextBox2.Text.EndsWith(".mp3") Then
                 cProcess.StartInfo.Arguments = String.Format("-i ""{0}"" -c:a libmp3lame -ac 2 -q:a 2 ""{1}"" ", wName, mPath + ".mp3")
                 mPath = mPath + ".mp3"
             Else
                 MsgBox("This function is currently disabled!", MsgBoxStyle.Critical)
+                Exit Sub
             End If
 
             cProcess.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
