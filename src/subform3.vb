@@ -81,9 +81,8 @@ Public Class subform3
             Button1.Enabled = False
         End Try
     End Sub
-    Public Sub DownloadList()
-        Dim nameofvid As String = ToFileName(VideoLibrary.YouTube.Default.GetVideo(TextBox1.Text).Title)
-        Dim ylink As String = TextBox1.Text
+    Public Sub DownloadList(ByVal ylink As String)
+        Dim nameofvid As String = ToFileName(VideoLibrary.YouTube.Default.GetVideo(ylink).Title)
         Dim rnd As New Random
         ' rand is 999 to 9998 and names the Desktop temp files, for example 4821 gives
         ' File-4821.aac and File-4821.mp3.
@@ -92,7 +91,7 @@ Public Class subform3
         My.Settings.download = True
         My.Settings.downlaodsize += 1
         Dim YouTube As YouTube = YouTube.Default
-        Dim vid As YouTubeVideo = (YouTube.GetVideo(TextBox1.Text))
+        Dim vid As YouTubeVideo = (YouTube.GetVideo(ylink))
         SetLabelText(Labelstat, "Status: Downloading... ")
 
 
@@ -237,8 +236,6 @@ Public Class subform3
             SR.Close() 'Don't forget to close the sreader!
             For Each item As Object In CheckedListBox1.Items
                 Try
-                    ' Setting TextBox1 fires TextChanged, and DownloadList reads TextBox1 when its
-                    ' thread runs, not when it is started.
                     TextBox1.Text = item
 
                     Dim nameofvid As String = ToFileName(YouTube.Default.GetVideo(item).Title)
@@ -248,7 +245,7 @@ Public Class subform3
                     TextBox2.Text = My.Computer.FileSystem.SpecialDirectories.Desktop & "\ProLoader\" & nameofvid & ".mp3"
                     Dim tt As New System.Threading.Thread(AddressOf DownloadList)
 
-                    tt.Start()
+                    tt.Start(item)
                 Catch ex As Exception
 
                 End Try
