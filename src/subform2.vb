@@ -36,6 +36,7 @@ Public Class subform2
     End Sub
     Private Sub fouroffour(ByVal numberfound As Integer, ByVal numbertotal As Integer)
         If numberfound < numbertotal Then
+            Button5.Text = "Download FFmpeg"
             MsgBox("Missing File(s)!", vbExclamation)
             Exit Sub
         End If
