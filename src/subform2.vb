@@ -61,11 +61,15 @@ Public Class subform2
 
             If a = System.Windows.Forms.DialogResult.Yes Then
                 Dim downden As New System.Net.WebClient
-                Dim ConvertData As String = downden.DownloadString("https://updates.example/ProLoader/master/version.txt")
-                Dim savePath As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\" & DateTime.Now.Millisecond & ".zip"
-                downden.DownloadFile("https://updates.example/ProLoader/archive/" & ConvertData & ".zip", savePath)
+                Try
+                    Dim ConvertData As String = downden.DownloadString("https://updates.example/ProLoader/master/version.txt")
+                    Dim savePath As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\" & DateTime.Now.Ticks & ".zip"
+                    downden.DownloadFile("https://updates.example/ProLoader/archive/" & ConvertData & ".zip", savePath)
 
-                MsgBox("File was saved as " + savePath, vbInformation)
+                    MsgBox("File was saved as " + savePath, vbInformation)
+                Catch ex As Exception
+                    MsgBox(ex.Message, vbCritical)
+                End Try
 
                 Exit Sub
             Else

@@ -40,20 +40,22 @@ Public Class subform3
 
 
     ''' <summary>
-    ''' Errors are shown and swallowed here, so the caller continues to the conversion step.
+    ''' Errors are shown and swallowed here; False tells the caller that no stream was saved.
     ''' </summary>
-    Private Sub SaveVideo(ByVal Link As String, ByVal Path As String)
+    Private Function SaveVideo(ByVal Link As String, ByVal Path As String) As Boolean
 
         Try
             Dim YouTube As YouTube = YouTube.Default
                 Dim vid As YouTubeVideo = (YouTube.GetVideo(Link))
 
                 File.WriteAllBytes(Path, vid.GetBytes())
+                Return True
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         SaveFileDialog1.Filter = "Audio|*.mp3|Video|*.mp4|All Files|*.*"
@@ -82,28 +84,28 @@ Public Class subform3
         End Try
     End Sub
     Public Sub DownloadList(ByVal ylink As String)
-        Dim nameofvid As String = ToFileName(VideoLibrary.YouTube.Default.GetVideo(ylink).Title)
-        Dim rnd As New Random
-        ' rand is 999 to 9998 and names the Desktop temp files, for example 4821 gives
-        ' File-4821.aac and File-4821.mp3.
-        Dim rand As String = rnd.Next(999, 9999)
-        ' These counters are raised when a stage starts and lowered when it ends.
-        My.Settings.download = True
-        My.Settings.downlaodsize += 1
-        Dim YouTube As YouTube = YouTube.Default
-        Dim vid As YouTubeVideo = (YouTube.GetVideo(ylink))
-        SetLabelText(Labelstat, "Status: Downloading... ")
-
-
-        Dim YouTube_ As YouTube = YouTube.Default
-        Dim vid_ As YouTubeVideo = (YouTube_.GetVideo(ylink))
-        File.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac", vid_.GetBytes())
-
-        My.Settings.downlaodsize -= 1
-        Dim cProcess As New Process()
-        Dim wName As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac"
-        Dim mPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".mp3"
         Try
+            Dim nameofvid As String = ToFileName(VideoLibrary.YouTube.Default.GetVideo(ylink).Title)
+            Dim rnd As New Random(Guid.NewGuid().GetHashCode())
+            ' rand is 999 to 9998 and names the Desktop temp files, for example 4821 gives
+            ' File-4821.aac and File-4821.mp3.
+            Dim rand As String = rnd.Next(999, 9999)
+            ' These counters are raised when a stage starts and lowered when it ends.
+            My.Settings.download = True
+            My.Settings.downlaodsize += 1
+            Dim YouTube As YouTube = YouTube.Default
+            Dim vid As YouTubeVideo = (YouTube.GetVideo(ylink))
+            SetLabelText(Labelstat, "Status: Downloading... ")
+
+
+            Dim YouTube_ As YouTube = YouTube.Default
+            Dim vid_ As YouTubeVideo = (YouTube_.GetVideo(ylink))
+            File.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac", vid_.GetBytes())
+
+            My.Settings.downlaodsize -= 1
+            Dim cProcess As New Process()
+            Dim wName As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac"
+            Dim mPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".mp3"
                 My.Settings.convertsize += 1
                 SetLabelText(Labelstat, "Status: Convert to mp3...")
             cProcess.StartInfo.FileName = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe"
@@ -114,9 +116,11 @@ Public Class subform3
             cProcess.Start()
             SetLabelText(Labelstat, "Status: Convert to path...")
             waitfilees:
-            ' The loop ends only after the copy and both deletes succeed; any exception, such as a
-            ' file still held by ffmpeg, restarts the poll.
+            ' The loop ends only after the copy and both deletes succeed; while ffmpeg runs, any
+            ' exception, such as a file still held by ffmpeg, restarts the poll. Once ffmpeg has
+            ' exited, a missing file or a failed copy ends the download with the error below.
             While True
+                Dim exited As Boolean = cProcess.HasExited
                 Try
                     If My.Computer.FileSystem.FileExists(mPath) Then
                         FileCopy(mPath, My.Computer.FileSystem.SpecialDirectories.Desktop + "\ProLoader\" & nameofvid & ".mp3")
@@ -124,8 +128,10 @@ Public Class subform3
                         File.Delete(wName)
                         File.Delete(mPath)
                         Exit While
+                    ElseIf exited Then
+                        Throw New FileNotFoundException("ffmpeg.exe wrote no mp3.", mPath)
                     End If
-                Catch ex As Exception
+                Catch ex As Exception When Not exited
                     GoTo waitfilees
                 End Try
                 End While
@@ -147,19 +153,19 @@ Public Class subform3
         Dim rand As String = rnd.Next(999, 9999)
         My.Settings.download = True
         My.Settings.downlaodsize += 1
-        Dim YouTube As YouTube = YouTube.Default
-        Dim vid As YouTubeVideo = (YouTube.GetVideo(TextBox1.Text))
-        ' The size comes from the full byte array, for example 5,242,880 bytes shows as 5 MB.
-        Dim bts As Integer = vid.GetBytes().Length
-        SetLabelText(Labelstat, "Status: Downloading... " & Math.Round(bts / 1024 / 1024, 1) & "MB")
-        SaveVideo(TextBox1.Text, My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" + rand + ".aac")
-        My.Settings.downlaodsize -= 1
-        Dim cProcess As New Process()
-        Dim wName As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" + rand + ".aac"
-        ' mPath has no extension until the .mp3 branch adds one, and it must match the output name
-        ' passed to ffmpeg.
-        Dim mPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" + rand
         Try
+            Dim YouTube As YouTube = YouTube.Default
+            Dim vid As YouTubeVideo = (YouTube.GetVideo(TextBox1.Text))
+            ' The size comes from the full byte array, for example 5,242,880 bytes shows as 5 MB.
+            Dim bts As Integer = vid.GetBytes().Length
+            SetLabelText(Labelstat, "Status: Downloading... " & Math.Round(bts / 1024 / 1024, 1) & "MB")
+            If Not SaveVideo(TextBox1.Text, My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" + rand + ".aac") Then Exit Sub
+            My.Settings.downlaodsize -= 1
+            Dim cProcess As New Process()
+            Dim wName As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" + rand + ".aac"
+            ' mPath has no extension until the .mp3 branch adds one, and it must match the output name
+            ' passed to ffmpeg.
+            Dim mPath As String = My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" + rand
             My.Settings.convertsize += 1
             SetLabelText(Labelstat, "Status: Convert ...")
             cProcess.StartInfo.FileName = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe"
@@ -178,14 +184,17 @@ Public Class subform3
             waitfiles:
 
             While True
+                Dim exited As Boolean = cProcess.HasExited
                 Try
                     If My.Computer.FileSystem.FileExists(mPath) Then
                         FileCopy(mPath, TextBox2.Text)
                         File.Delete(wName)
                         File.Delete(mPath)
                         Exit While
+                    ElseIf exited Then
+                        Throw New FileNotFoundException("ffmpeg.exe wrote no mp3.", mPath)
                     End If
-                Catch ex As Exception
+                Catch ex As Exception When Not exited
                     GoTo waitfiles
                 End Try
             End While

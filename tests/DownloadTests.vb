@@ -49,25 +49,53 @@ Public Class DownloadTests
 
     <Fact>
     Public Sub PathThatIsNotMp3EndsDownloadAfterBox()
-        Dim left As String() = Directory.GetFiles(Media.Desktop, "File-*")
         Ui.Run(Sub(forms)
                    Dim page = forms.subform3
-                   Dim answered As Boolean = False
                    page.TextBox1.Text = "https://youtu.be/song1"
                    page.TextBox2.Text = Path.Combine(Media.Folder, "First Song.mp4")
-                   Ui.Answer(Sub(box)
-                                 box.Close()
-                                 answered = True
-                             End Sub)
-                   page.Button1.PerformClick()
-                   Assert.True(Ui.WaitFor(Function() answered))
-                   Ui.WaitFor(Function() page.Labelstat.Text <> "Status: Convert ...", 3)
-                   Assert.Equal("Status: Convert ...", page.Labelstat.Text)
+                   Assert.Equal("Status: Convert ...", StatusAfterBox(page))
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FailedDownloadEndsAfterErrorBox()
+        Media.Video("broken", "Broken", 1)
+        File.WriteAllText(Path.Combine(Media.Folder, "broken.aac"), "no stream")
+        Ui.Run(Sub(forms)
+                   Dim page = forms.subform3
+                   page.TextBox1.Text = "https://youtu.be/broken"
+                   page.TextBox2.Text = Path.Combine(Media.Folder, "Broken.mp3")
+                   Assert.Equal("Status: ERROR with ffmpeg.exe!", StatusAfterBox(page))
+
+                   page.TextBox1.Text = "https://youtu.be/song1"
+                   page.TextBox2.Text = Path.Combine(Media.Folder, "gone", "First Song.mp3")
+                   Assert.Equal("Status: ERROR with ffmpeg.exe!", StatusAfterBox(page))
+
+                   ' Mono takes the Desktop from XDG_DESKTOP_DIR: a folder that is not there fails
+                   ' the stream's write.
+                   Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Path.Combine(Media.Folder, "gone"))
+                   Try
+                       page.TextBox2.Text = Path.Combine(Media.Folder, "First Song.mp3")
+                       Assert.StartsWith("Status: Downloading...", StatusAfterBox(page))
+                   Finally
+                       Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
+                   End Try
+               End Sub)
+    End Sub
+
+    ' Starts the download, closes the box that it shows, and gives the status 3 seconds later; the
+    ' files that it left on the Desktop are deleted.
+    Private Function StatusAfterBox(ByVal page As subform3) As String
+        Dim left As String() = Directory.GetFiles(Media.Desktop, "File-*")
+        Dim closed As Func(Of Boolean) = Ui.CloseNext()
+        page.Button1.PerformClick()
+        Assert.True(Ui.WaitFor(closed))
+        Ui.WaitFor(Function() False, 3)
         For Each stream In Directory.GetFiles(Media.Desktop, "File-*").Except(left)
             File.Delete(stream)
         Next
-    End Sub
+        Return page.Labelstat.Text
+    End Function
 
     <Fact>
     Public Sub SaveDialogPutsChosenPathInPathBox()

@@ -23,4 +23,27 @@ Public Class ListTests
         Dim seconds = songs.Select(Function(song) Math.Round(Double.Parse(Media.Probe(song)(1), CultureInfo.InvariantCulture)))
         Assert.Equal({1.0, 3.0}, seconds)
     End Sub
+
+    <Fact>
+    Public Sub FailedListDownloadEndsAfterErrorBox()
+        Media.Video("broken", "Broken", 1)
+        File.WriteAllText(Path.Combine(Media.Folder, "broken.aac"), "no stream")
+        Dim list As String = Path.Combine(Media.Folder, "BrokenList.txt")
+        File.WriteAllLines(list, {"https://youtu.be/broken"})
+        Dim left As String() = Directory.GetFiles(Media.Desktop, "File-*")
+        Ui.Run(Sub(forms)
+                   Dim page = forms.subform3
+                   Ui.Choose(list, "Open")
+                   page.Button3.PerformClick()
+                   Assert.True(Ui.WaitFor(Ui.CloseNext()))
+                   Assert.Equal("Status: ERROR with ffmpeg.exe!", page.Labelstat.Text)
+
+                   Dim closed As Func(Of Boolean) = Ui.CloseNext()
+                   page.DownloadList("https://youtu.be/none")
+                   Assert.True(closed())
+               End Sub)
+        For Each stream In Directory.GetFiles(Media.Desktop, "File-*").Except(left)
+            File.Delete(stream)
+        Next
+    End Sub
 End Class

@@ -48,6 +48,16 @@ Module Ui
         timer.Start()
     End Sub
 
+    ' Closes the next modal dialog; the function answers True once it is closed.
+    Function CloseNext() As Func(Of Boolean)
+        Dim closed As Boolean = False
+        Answer(Sub(box)
+                   box.Close()
+                   closed = True
+               End Sub)
+        Return Function() closed
+    End Function
+
     ' Answers a file dialog: the file name typed, then the button with the given text.
     Sub Choose(ByVal file As String, ByVal button As String)
         Answer(Sub(dialog)
