@@ -54,17 +54,17 @@ Public Class subform2
         If UpdateURL("https://updates.example/ProLoader/master/version.txt") = True Then
             Label2.Text = "Status: New Version aviable!"
 
-            Dim a As DialogResult
+            Dim answer As DialogResult
 
-            a = MessageBox.Show("Update aviable! Do you want to Download?", "Updater", System.Windows.Forms.MessageBoxButtons.YesNo)
+            answer = MessageBox.Show("Update aviable! Do you want to Download?", "Updater", System.Windows.Forms.MessageBoxButtons.YesNo)
 
 
-            If a = System.Windows.Forms.DialogResult.Yes Then
-                Dim downden As New System.Net.WebClient
+            If answer = System.Windows.Forms.DialogResult.Yes Then
+                Dim downloader As New System.Net.WebClient
                 Try
-                    Dim ConvertData As String = downden.DownloadString("https://updates.example/ProLoader/master/version.txt")
+                    Dim NewVersion As String = downloader.DownloadString("https://updates.example/ProLoader/master/version.txt")
                     Dim savePath As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\" & DateTime.Now.Ticks & ".zip"
-                    downden.DownloadFile("https://updates.example/ProLoader/archive/" & ConvertData & ".zip", savePath)
+                    downloader.DownloadFile("https://updates.example/ProLoader/archive/" & NewVersion & ".zip", savePath)
 
                     MsgBox("File was saved as " + savePath, vbInformation)
                 Catch ex As Exception
@@ -84,10 +84,10 @@ Public Class subform2
         If System.IO.File.Exists(System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe") = True Then
             Exit Sub
         End If
-        Dim downden As New System.Net.WebClient
+        Dim downloader As New System.Net.WebClient
         Dim AppURL As String = "https://downloads.example/ffmpeg/ffmpeg.exe"
         Try
-            downden.DownloadFile(AppURL, System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe")
+            downloader.DownloadFile(AppURL, System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\ffmpeg.exe")
         Catch ex As Exception
             subform3.Labelstat.Text = "Status: Missing FFmpeg.exe - Please Install it"
             Label2.Text = "Status: Missing FFmpeg.exe - Please Install it"
@@ -95,12 +95,12 @@ Public Class subform2
 
     End Sub
 
-    Private Sub downloade(sender As Object, e As System.Net.DownloadProgressChangedEventArgs)
+    Private Sub downloadprogress(sender As Object, e As System.Net.DownloadProgressChangedEventArgs)
         'Receiving Bytes
-        Dim ReceivedBytesfff As String = (e.BytesReceived / 1024 / 1024).ToString
-        Dim TotalBytesfff As String = (e.TotalBytesToReceive / 1024 / 1024).ToString
-        Dim ProgressPercentagee As String = e.ProgressPercentage.ToString + "%"
-        Label2.Text = "Status: Downloading... " + ReceivedBytesfff + " MB / " + TotalBytesfff + " - " + ProgressPercentagee
+        Dim ReceivedMegabytes As String = (e.BytesReceived / 1024 / 1024).ToString
+        Dim TotalMegabytes As String = (e.TotalBytesToReceive / 1024 / 1024).ToString
+        Dim ProgressPercentage As String = e.ProgressPercentage.ToString + "%"
+        Label2.Text = "Status: Downloading... " + ReceivedMegabytes + " MB / " + TotalMegabytes + " - " + ProgressPercentage
     End Sub
 
     Private Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
