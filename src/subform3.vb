@@ -15,7 +15,7 @@ Public Class subform3
             Labelstat.Text = "Status: Please enter a Path!"
         Else
             Labelstat.Text = "Status: Start download..."
-            Dim tds As New System.Threading.Thread(AddressOf dd)
+            Dim tds As New System.Threading.Thread(AddressOf DownloadSingle)
             My.Settings.download = True
             tds.Start()
             My.Settings.url = TextBox2.Text
@@ -46,7 +46,7 @@ Public Class subform3
 
         Try
             Dim YouTube As YouTube = YouTube.Default
-                Dim vid As YouTubeVideo = (YouTube.GetVideo(Link))
+                Dim vid As YouTubeVideo = YouTube.GetVideo(Link)
 
                 File.WriteAllBytes(Path, vid.GetBytes())
                 Return True
@@ -67,8 +67,8 @@ Public Class subform3
 
     Private Sub TextBox1_TextChanged_1(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         Try
-            Dim getvideotitle As YouTubeVideo = (YouTube.Default.GetVideo(TextBox1.Text))
-            Labelvid.Text = "Video: " & getvideotitle.Title
+            Dim vid As YouTubeVideo = YouTube.Default.GetVideo(TextBox1.Text)
+            Labelvid.Text = "Video: " & vid.Title
             Dim Words() As String
             Words = Split(Labelvid.Text, ":")
             ' Words(1) is the text between the first and second colon, space included: "Video: A:
@@ -94,12 +94,12 @@ Public Class subform3
             My.Settings.download = True
             My.Settings.downlaodsize += 1
             Dim YouTube As YouTube = YouTube.Default
-            Dim vid As YouTubeVideo = (YouTube.GetVideo(ylink))
+            Dim vid As YouTubeVideo = YouTube.GetVideo(ylink)
             SetLabelText(Labelstat, "Status: Downloading... ")
 
 
             Dim YouTube_ As YouTube = YouTube.Default
-            Dim vid_ As YouTubeVideo = (YouTube_.GetVideo(ylink))
+            Dim vid_ As YouTubeVideo = YouTube_.GetVideo(ylink)
             File.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac", vid_.GetBytes())
 
             My.Settings.downlaodsize -= 1
@@ -115,7 +115,7 @@ Public Class subform3
             cProcess.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
             cProcess.Start()
             SetLabelText(Labelstat, "Status: Convert to path...")
-            waitfilees:
+            waitfiles:
             ' The loop ends only after the copy and both deletes succeed; while ffmpeg runs, any
             ' exception, such as a file still held by ffmpeg, restarts the poll. Once ffmpeg has
             ' exited, a missing file or a failed copy ends the download with the error below.
@@ -132,7 +132,7 @@ Public Class subform3
                         Throw New FileNotFoundException("ffmpeg.exe wrote no mp3.", mPath)
                     End If
                 Catch ex As Exception When Not exited
-                    GoTo waitfilees
+                    GoTo waitfiles
                 End Try
                 End While
 
@@ -148,14 +148,14 @@ Public Class subform3
 
 
     End Sub
-    Private Sub dd()
+    Private Sub DownloadSingle()
         Dim rnd As New Random
         Dim rand As String = rnd.Next(999, 9999)
         My.Settings.download = True
         My.Settings.downlaodsize += 1
         Try
             Dim YouTube As YouTube = YouTube.Default
-            Dim vid As YouTubeVideo = (YouTube.GetVideo(TextBox1.Text))
+            Dim vid As YouTubeVideo = YouTube.GetVideo(TextBox1.Text)
             ' The size comes from the full byte array, for example 5,242,880 bytes shows as 5 MB.
             Dim bts As Integer = vid.GetBytes().Length
             SetLabelText(Labelstat, "Status: Downloading... " & Math.Round(bts / 1024 / 1024, 1) & "MB")
