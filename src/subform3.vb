@@ -97,10 +97,7 @@ Public Class subform3
             Dim vid As YouTubeVideo = YouTube.GetVideo(ylink)
             SetLabelText(Labelstat, "Status: Downloading... ")
 
-
-            Dim YouTube_ As YouTube = YouTube.Default
-            Dim vid_ As YouTubeVideo = YouTube_.GetVideo(ylink)
-            File.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac", vid_.GetBytes())
+            File.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Desktop + "\File-" & rand & ".aac", vid.GetBytes())
 
             My.Settings.downlaodsize -= 1
             Dim cProcess As New Process()
